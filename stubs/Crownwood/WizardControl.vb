@@ -150,16 +150,21 @@ Namespace Crownwood.DotNetMagic.Controls
         Friend Sub ShowSelectedPage()
             If Me.miSelectedIndex < 0 OrElse Me.miSelectedIndex >= Me.mobjPages.Count Then Exit Sub
             Dim objPage As WizardPage = Me.mobjPages(Me.miSelectedIndex)
-            ' Every page stands in the body, the shown one visible, so that each follows the size.
             For Each objEach As WizardPage In Me.mobjPages
-                objEach.Dock = DockStyle.Fill
-                If objEach.Parent IsNot Me.mpnlBody Then Me.mpnlBody.Controls.Add(objEach)
                 objEach.Visible = objEach Is objPage
             Next
             Me.ShowSubTitle()
             Me.mbtnBack.Enabled = Me.miSelectedIndex > 0
             Me.mbtnNext.Enabled = Me.miSelectedIndex < Me.mobjPages.Count - 1
             RaiseEvent WizardPageEnter(objPage, Me)
+        End Sub
+
+        ' Every page stands in the body, hidden until shown, so that each follows the body's size.
+        Friend Sub AddPage(ByVal objPage As WizardPage)
+            objPage.Wizard = Me
+            objPage.Dock = DockStyle.Fill
+            objPage.Visible = False
+            Me.mpnlBody.Controls.Add(objPage)
         End Sub
 
         ' The hidden pages, which docking leaves alone, follow the body's size as the shown one does.
@@ -205,8 +210,8 @@ Namespace Crownwood.DotNetMagic.Controls
 
         Public Sub AddRange(ByVal pages As WizardPage())
             For Each objPage As WizardPage In pages
-                objPage.Wizard = Me.mobjWizard
                 Me.Add(objPage)
+                Me.mobjWizard.AddPage(objPage)
             Next
             Me.mobjWizard.ShowSelectedPage()
         End Sub
