@@ -8,6 +8,9 @@ Module Common
             tableCmd.Connection = connection
             ' The fourth restriction, TABLE_TYPE "TABLE", leaves out views and system tables.
             Dim tableOleDbSchemaTable As DataTable = connection.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"}) ' getting table list
+            ' Every table of the database, system and linked ones too, to tell a table left out
+            ' above from one that is not there.
+            Dim allTablesSchemaTable As DataTable = connection.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, Nothing})
             Dim tableOledbRecord As DataRow
             Dim selectCmdText As Object
             Dim oleDbSelectDataAdapter As OleDb.OleDbDataAdapter
@@ -54,6 +57,10 @@ Module Common
                 relationName = relationTblRow.Item("szRelationship")
                 referencedTable = relationTblRow.Item("szReferencedObject")
                 objectTable = relationTblRow.Item("szObject")
+                ' A relationship of a system or linked table, which is not loaded, is skipped.
+                If Not (dataSetObject.Tables.Contains(referencedTable) AndAlso dataSetObject.Tables.Contains(objectTable)) _
+                    AndAlso allTablesSchemaTable.Select("TABLE_NAME = '" & referencedTable.Replace("'", "''") & "'").Length > 0 _
+                    AndAlso allTablesSchemaTable.Select("TABLE_NAME = '" & objectTable.Replace("'", "''") & "'").Length > 0 Then Continue For
                 ' Quotes are doubled so a relationship name containing an apostrophe does not
                 ' break the filter expression.
                 view.RowFilter = "szRelationship = '" & relationName.Replace("'", "''") & "'"
@@ -91,8 +98,8 @@ Module Common
             currentMethod &= "Method:  " & StackFrameCall.GetMethod.Name & vbCrLf
             currentMethod &= "Message: " & ex.Message
             MsgBox(currentMethod, MsgBoxStyle.Critical, ex.Source)
-            ' Any failure, such as a relationship naming a table not loaded, shows a message and
-            ' returns Nothing, which callers must check.
+            ' Any failure, such as a relationship naming a table that is not in the database,
+            ' shows a message and returns Nothing, which callers must check.
             Return Nothing
         End Try
     End Function  'getDataSet

@@ -69,7 +69,7 @@ Public Class frmMain
     ''' root parent lists (tables with no parents of their own) are cut down to the rows the
     ''' child still references. Then the child list is filtered by the selections of all its
     ''' listed parents. A list keeps its previous selection where those rows survive; otherwise
-    ''' its first item is selected. The selection for TableName must already be in mobjSelected.
+    ''' its first item, if it has one, is selected. The selection for TableName must already be in mobjSelected.
     ''' Returns False when TableName has no list, and shows errors in a message box instead of
     ''' raising them. Relations among listed tables must not form a cycle, or the recursion does
     ''' not end.
@@ -150,7 +150,7 @@ Public Class frmMain
                                             ' after this Items(0) is the alphabetically first
                                             ' entry.
                                             .Sort()
-                                            If .SelectedItems.Count = 0 Then
+                                            If .SelectedItems.Count = 0 AndAlso .Items.Count > 0 Then
                                                 .Items(0).Selected = True
                                                 Me.UpdateSelected(sParent3, .Items(0).Tag)
                                                 strFilter3 = strFilter3 & "," & .Items(0).Tag.ToString
@@ -199,8 +199,8 @@ Public Class frmMain
                                 End With
                                 .Items.Add(objItem)
                             Next
-                            ' Unlike the root lists above, an empty child list is allowed
-                            ' here.
+                            ' As with the root lists above, a list left empty gets no
+                            ' selection.
                             If .SelectedItems.Count = 0 AndAlso .Items.Count > 0 Then
                                 .Items(0).Selected = True
                                 Me.UpdateSelected(sTable, .Items(0).Tag)

@@ -14,22 +14,31 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub RelationshipToAMissingTableShowsAMessageAndGivesNothing()
+    Public Sub RelationshipToAMissingTableShowsAMessageAndOneOfSystemTablesIsSkipped()
         Dim sFolder As String = ChangedDatabase("INSERT INTO MSysRelationships VALUES ('LostModes', 'Lost', 'ID', 'Modes', 'ID')")
         Dim objConnection As Object = Connect(Path.Combine(sFolder, "DRARIFEN.mdb"))
         Using tmrWatch As Timer = WatchMessages()
             Assert.Null(Common.getDataSetAndFill(objConnection))
         End Using
         Assert.Contains("getDataSetAndFill", Messages.Single())
+        sFolder = ChangedDatabase("CREATE TABLE MSysNavPaneGroups (Id INTEGER PRIMARY KEY, Name TEXT); " & _
+            "CREATE TABLE MSysNavPaneGroupToObjects (Id INTEGER PRIMARY KEY, GroupID INTEGER); " & _
+            "INSERT INTO MSysRelationships VALUES ('MSysNavPaneGroupsMSysNavPaneGroupToObjects', 'MSysNavPaneGroups', 'Id', 'MSysNavPaneGroupToObjects', 'GroupID')")
+        Dim dstData As DataSet
+        Using tmrWatch As Timer = WatchMessages()
+            dstData = Common.getDataSetAndFill(Connect(Path.Combine(sFolder, "DRARIFEN.mdb")))
+        End Using
+        Assert.Empty(Messages)
+        Assert.Equal(10, dstData.Tables.Count)
+        Assert.Equal(9, dstData.Relations.Count)
     End Sub
 
     <Fact>
     Public Sub ErrorInTheCascadeNamesTheTable()
-        ' A constraint without improvements leaves the improvement types with nothing to choose.
-        Dim frmForm As frmMain = OpenMain(ChangedDatabase("DELETE FROM Improvements WHERE ContraintID = (SELECT ID FROM Constraints WHERE Name = 'Gate congestion')"))
-        Assert.Empty(Messages)
-        Choose(frmForm.lvwConstraintLocations, "Terminal Gate")
-        Assert.Contains("Table: Constraints", Messages.Single())
+        ' Sub-modes without descriptions can't be listed when the cascade from the first mode
+        ' reaches them.
+        Dim frmForm As frmMain = OpenMain(ChangedDatabase("ALTER TABLE SubModes DROP COLUMN Description"))
+        Assert.Contains("Table: Modes", Messages.Single())
         frmForm.Close()
     End Sub
 

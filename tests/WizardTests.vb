@@ -62,6 +62,17 @@ Public Class WizardTests
         Assert.Equal("Select improvement actions", frmForm.pgeImprovements.SubTitle)
         Assert.Empty(Messages)
         frmForm.Close()
+        ' A mode without sub-modes empties every list below it, and the next mode fills them again.
+        frmForm = OpenMain(ChangedDatabase("INSERT INTO Modes VALUES (5, 'Air Cargo', 'Freight carried by air')"))
+        Choose(frmForm.lvwModes, "Air Cargo")
+        Assert.Empty(Texts(frmForm.lvwSubModes))
+        Assert.Empty(Texts(frmForm.lvwConstraintTypes))
+        Assert.Empty(Texts(frmForm.lvwImprovementTypes))
+        Assert.Empty(Texts(frmForm.lvwImplementedProjects))
+        Choose(frmForm.lvwModes, "Rail")
+        Assert.Equal({"Yard Operating Plan Revision"}, Texts(frmForm.lvwImplementedProjects))
+        Assert.Empty(Messages)
+        frmForm.Close()
     End Sub
 
     <Fact>
