@@ -308,33 +308,6 @@ Public Class frmMain
                 .HideSelection = False
                 Dim drwCurrent As DataRow
                 Dim objItem As ListViewItem
-                For Each drwCurrent In Me.mobjDataset.Tables("Constraints").Rows
-                    objItem = New ListViewItem
-                    With objItem
-                        .Text = drwCurrent(Me.msDisplayField).ToString
-                        .ToolTipText = drwCurrent(Me.msDescriptionField).ToString
-                        .Tag = drwCurrent(Me.msValueField).ToString
-                    End With
-                    .Items.Add(objItem)
-                Next
-                .Sort()
-                objItem = .Items(0)
-                objItem.Selected = True
-                ' intialize the list
-                Me.UpdateSelected("Constraints", objItem.Tag)
-            End With
-
-            With Me.lvwConstraints
-                .View = View.Details
-                .HeaderStyle = ColumnHeaderStyle.None
-                Dim clh As New ColumnHeader
-                With clh
-                    .Width = Me.lvwConstraints.ClientSize.Width - SystemInformation.VerticalScrollBarWidth
-                End With
-                .Columns.Add(clh)
-                .HideSelection = False
-                Dim drwCurrent As DataRow
-                Dim objItem As ListViewItem
                 For Each drwCurrent In Me.mobjDataset.Tables("ConstraintTypes").Rows
                     objItem = New ListViewItem
                     With objItem
@@ -349,6 +322,33 @@ Public Class frmMain
                 objItem.Selected = True
                 ' intialize the list
                 Me.UpdateSelected("ConstraintTypes", objItem.Tag)
+            End With
+
+            With Me.lvwConstraints
+                .View = View.Details
+                .HeaderStyle = ColumnHeaderStyle.None
+                Dim clh As New ColumnHeader
+                With clh
+                    .Width = Me.lvwConstraints.ClientSize.Width - SystemInformation.VerticalScrollBarWidth
+                End With
+                .Columns.Add(clh)
+                .HideSelection = False
+                Dim drwCurrent As DataRow
+                Dim objItem As ListViewItem
+                For Each drwCurrent In Me.mobjDataset.Tables("Constraints").Rows
+                    objItem = New ListViewItem
+                    With objItem
+                        .Text = drwCurrent(Me.msDisplayField).ToString
+                        .ToolTipText = drwCurrent(Me.msDescriptionField).ToString
+                        .Tag = drwCurrent(Me.msValueField).ToString
+                    End With
+                    .Items.Add(objItem)
+                Next
+                .Sort()
+                objItem = .Items(0)
+                objItem.Selected = True
+                ' intialize the list
+                Me.UpdateSelected("Constraints", objItem.Tag)
             End With
 
             With Me.lvwImprovementTypes
