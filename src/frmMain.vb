@@ -742,11 +742,11 @@ Public Class frmMain
                     End If
                 Next
                 ' Two blank rows separate projects, and the last pair is removed after the
-                ' loop. For example, projects with 5 and 4 shown fields give 5+2+4+2 = 13
-                ' rows, then 11.
+                ' loop, if the query gave any project. For example, projects with 5 and 4 shown
+                ' fields give 5+2+4+2 = 13 rows, then 11.
                 Me.grdDetails.Rows.Count += 2
             Next
-            Me.grdDetails.Rows.Count -= 2
+            If Me.grdDetails.Rows.Count > 0 Then Me.grdDetails.Rows.Count -= 2
         Catch ex As Exception
             Dim objFrame As New StackFrame()
             Dim sText As String = "Class:   " & Me.GetType().Name & vbCrLf
