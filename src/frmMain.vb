@@ -908,7 +908,7 @@ Public Class frmMain
     ''' <summary>
     ''' Names ending in .pdf are taken relative to a Documents folder beside the executable;
     ''' anything else goes to the shell as is. Each link is opened on its own, so one that fails
-    ''' does not stop the rest.
+    ''' shows a message and does not stop the rest.
     ''' </summary>
     Private Sub btnLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLink.Click
         Dim sLink As String
@@ -921,7 +921,12 @@ Public Class frmMain
                     System.Diagnostics.Process.Start(sLink)
                 End If
             Catch ex As Exception
-
+                Dim objFrame As New StackFrame()
+                Dim sText As String = "Class:   " & Me.GetType().Name & vbCrLf
+                sText &= "Method:  " & objFrame.GetMethod().Name & vbCrLf
+                sText &= "Link: " & sLink & vbCrLf
+                sText &= "Message: " & ex.Message
+                MsgBox(sText, MsgBoxStyle.Critical, ex.Source)
             End Try
         Next
     End Sub
