@@ -69,7 +69,7 @@ Public Class frmMain
     ''' root parent lists (tables with no parents of their own) are cut down to the rows the
     ''' child still references. Then the child list is filtered by the selections of all its
     ''' listed parents. A list keeps its previous selection where those rows survive; otherwise
-    ''' its first item, if it has one, is selected. The selection for TableName must already be in mobjSelected.
+    ''' its first item is selected. The selection for TableName must already be in mobjSelected.
     ''' Returns False when TableName has no list, and shows errors in a message box instead of
     ''' raising them. Relations among listed tables must not form a cycle, or the recursion does
     ''' not end.
