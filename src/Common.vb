@@ -40,8 +40,8 @@ Module Common
             Dim relationTblAdapter As OleDb.OleDbDataAdapter
             relationTblAdapter = New OleDb.OleDbDataAdapter( _
             relationGetCmd)
-            Dim relationTblTbl As New DataTable()
-            relationTblAdapter.Fill(relationTblTbl)
+            Dim relationTbl As New DataTable()
+            relationTblAdapter.Fill(relationTbl)
 
             Dim sqlgetcolumn As String
             sqlgetcolumn = "SELECT * FROM MSysRelationships"
@@ -53,7 +53,7 @@ Module Common
             Dim view As DataView = dt.DefaultView
 
             Dim relationName, referencedTable, objectTable As String
-            For Each relationTblRow As DataRow In relationTblTbl.Rows
+            For Each relationTblRow As DataRow In relationTbl.Rows
                 relationName = relationTblRow.Item("szRelationship")
                 referencedTable = relationTblRow.Item("szReferencedObject")
                 objectTable = relationTblRow.Item("szObject")
