@@ -30,7 +30,7 @@ Partial Class frmMain
         Me.pnlModes = New System.Windows.Forms.Panel
         Me.lvwModes = New System.Windows.Forms.ListView
         Me.Label1 = New System.Windows.Forms.Label
-        Me.szContraints = New C1.Win.C1Sizer.C1Sizer
+        Me.szConstraints = New C1.Win.C1Sizer.C1Sizer
         Me.pnlConstraintName = New System.Windows.Forms.Panel
         Me.lvwConstraints = New System.Windows.Forms.ListView
         Me.Label5 = New System.Windows.Forms.Label
@@ -86,8 +86,8 @@ Partial Class frmMain
         Me.szModes.SuspendLayout()
         Me.pnlSubModes.SuspendLayout()
         Me.pnlModes.SuspendLayout()
-        CType(Me.szContraints, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.szContraints.SuspendLayout()
+        CType(Me.szConstraints, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.szConstraints.SuspendLayout()
         Me.pnlConstraintName.SuspendLayout()
         Me.pnlConstraintType.SuspendLayout()
         Me.pnlConstraintLocation.SuspendLayout()
@@ -196,18 +196,18 @@ Partial Class frmMain
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "Mode of Interest:"
         '
-        'szContraints
+        'szConstraints
         '
-        Me.szContraints.Controls.Add(Me.pnlConstraintName)
-        Me.szContraints.Controls.Add(Me.pnlConstraintType)
-        Me.szContraints.Controls.Add(Me.pnlConstraintLocation)
-        Me.szContraints.GridDefinition = "44.4866920152091:False:False;50.9505703422053:False:False;" & Global.Microsoft.VisualBasic.ChrW(9) & "48.024948024948:False:False;49.4802494802495:False:False;"
-        Me.szContraints.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.szContraints.Location = New System.Drawing.Point(6, 6)
-        Me.szContraints.Name = "szContraints"
-        Me.szContraints.Size = New System.Drawing.Size(481, 263)
-        Me.szContraints.TabIndex = 9
-        Me.szContraints.TabStop = False
+        Me.szConstraints.Controls.Add(Me.pnlConstraintName)
+        Me.szConstraints.Controls.Add(Me.pnlConstraintType)
+        Me.szConstraints.Controls.Add(Me.pnlConstraintLocation)
+        Me.szConstraints.GridDefinition = "44.4866920152091:False:False;50.9505703422053:False:False;" & Global.Microsoft.VisualBasic.ChrW(9) & "48.024948024948:False:False;49.4802494802495:False:False;"
+        Me.szConstraints.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.szConstraints.Location = New System.Drawing.Point(6, 6)
+        Me.szConstraints.Name = "szConstraints"
+        Me.szConstraints.Size = New System.Drawing.Size(481, 263)
+        Me.szConstraints.TabIndex = 9
+        Me.szConstraints.TabStop = False
         '
         'pnlConstraintName
         '
@@ -801,7 +801,7 @@ Partial Class frmMain
         'pgeConstraints
         '
         Me.pgeConstraints.CaptionTitle = "(Page Title)"
-        Me.pgeConstraints.Control = Me.szContraints
+        Me.pgeConstraints.Control = Me.szConstraints
         Me.pgeConstraints.FullPage = False
         Me.pgeConstraints.InactiveBackColor = System.Drawing.Color.Empty
         Me.pgeConstraints.InactiveTextBackColor = System.Drawing.Color.Empty
@@ -875,8 +875,8 @@ Partial Class frmMain
         Me.pnlSubModes.PerformLayout()
         Me.pnlModes.ResumeLayout(False)
         Me.pnlModes.PerformLayout()
-        CType(Me.szContraints, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.szContraints.ResumeLayout(False)
+        CType(Me.szConstraints, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.szConstraints.ResumeLayout(False)
         Me.pnlConstraintName.ResumeLayout(False)
         Me.pnlConstraintName.PerformLayout()
         Me.pnlConstraintType.ResumeLayout(False)
@@ -913,7 +913,7 @@ Partial Class frmMain
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents szContraints As C1.Win.C1Sizer.C1Sizer
+    Friend WithEvents szConstraints As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents pnlConstraintName As System.Windows.Forms.Panel
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents pnlConstraintType As System.Windows.Forms.Panel
