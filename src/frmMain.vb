@@ -15,7 +15,7 @@ Public Class frmMain
     Private mobjSelected As New Hashtable
     Private mobjControls As New Hashtable
     Private mobjLinks As New Collection
-    Private msProjctTable As String = "ImplementedProjects"
+    Private msProjectTable As String = "ImplementedProjects"
     Private msDisplayField As String = "Name"
     Private msValueField As String = "ID"
     Private msDescriptionField As String = "Description"
@@ -106,15 +106,15 @@ Public Class frmMain
                                         Dim sParent3 As String = odrRelation3.ParentTable.TableName
                                         Dim lvw3 As ListView = CType(Me.mobjControls(sParent3), ListView)
                                         clcItems = CType(Me.mobjSelected(sParent3), Collection)
-                                        Dim sCChieldColumns3 As String = odrRelation3.ChildColumns(0).ColumnName
+                                        Dim sChildColumns3 As String = odrRelation3.ChildColumns(0).ColumnName
                                         ' Distinct values of the key that links the filtered
                                         ' child rows to this other parent.
-                                        Dim dtbChildColumns3 As DataTable = odvFiltered.ToTable(True, sCChieldColumns3)
+                                        Dim dtbChildColumns3 As DataTable = odvFiltered.ToTable(True, sChildColumns3)
                                         Dim strFilter3 As String
                                         Dim objRow3 As DataRow
                                         strFilter3 = "0"
                                         For Each objRow3 In dtbChildColumns3.Rows
-                                            strFilter3 = strFilter3 & "," & objRow3(sCChieldColumns3).ToString
+                                            strFilter3 = strFilter3 & "," & objRow3(sChildColumns3).ToString
                                         Next
                                         ' Keeps only parent rows referenced by at least one
                                         ' filtered child row, e.g. keys 3 and 7 give "ID IN
@@ -700,13 +700,13 @@ Public Class frmMain
             End If
             Dim sKey As String = Me.lvwImplementedProjects.Tag.ToString
             Me.ClearSelected(sKey)
-            Dim lvwCurrent As ListViewItem
+            Dim objItem As ListViewItem
             Dim sFilter As String = "0"
-            For Each lvwCurrent In Me.lvwImplementedProjects.SelectedItems
-                Me.UpdateSelected(sKey, lvwCurrent.Tag)
+            For Each objItem In Me.lvwImplementedProjects.SelectedItems
+                Me.UpdateSelected(sKey, objItem.Tag)
                 ' This list allows multiple selection, so several IDs can go into the IN list,
                 ' e.g. "0,12,15".
-                sFilter += "," + lvwCurrent.Tag
+                sFilter += "," + objItem.Tag
             Next
             Dim dtbData As DataTable
             Dim drwCurrent As DataRow
